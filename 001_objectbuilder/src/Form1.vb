@@ -206,6 +206,7 @@ Public Class Form1
             End If
 
             lstField.Items.Add(txtFieldname.Text.Trim)
+            btnDel.Enabled = True
             index = lstField.Items.Count - 1
 
             If (chkAddValues.Checked = True) Then
