@@ -1,5 +1,3 @@
-Imports System.Xml.Linq
-
 ' Drives the real Form1 as a user does; a timer answers its modal dialogs.
 Public Class FormTests
     Implements IDisposable
