@@ -153,7 +153,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Sub Update_WritesTheBoxesIntoTheSelectedRow()
+    Sub Update_WritesTheBoxesIntoTheSelectedRow_AndItsValuesUnderTheNewName()
         AddProperty("size", "Size", "Integer")
         f.lstField.Items(0).Selected = True
         f.txttitle.Text = "Width"
@@ -163,6 +163,16 @@ Public Class FormTests
         f.btnUpdate.PerformClick()
         Assert.Equal({"size|Width|Double|False|2"}, Rows())
         Assert.Empty(f.lstField.SelectedItems)
+        AddProperty("color", "Colour", "Text", "Red")
+        f.lstField.Items(1).Selected = True
+        f.txtFieldname.Text = "hue"
+        f.TabControl1.SelectTab(1)
+        f.txtFieldVal.Text = "Blue"
+        f.btnAddFieldVal.PerformClick()
+        f.TabControl1.SelectTab(0)
+        f.btnUpdate.PerformClick()
+        Dim x = Create(), ns = x.Name.Namespace
+        Assert.Equal({"Red", "Blue"}, x.Element(ns + "constraints").Descendants(ns + "value").Select(Function(v) v.Value))
     End Sub
 
     <Fact>

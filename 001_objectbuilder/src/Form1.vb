@@ -82,8 +82,7 @@ Public Class Form1
     Private Sub txtFieldVal_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtFieldVal.KeyPress
         Try
             ' These are ASCII codes for comma, period, slash, apostrophe, semicolon, brackets and
-            ' asterisk. The comma in particular must stay blocked because it is the separator in
-            ' the Values entries.
+            ' asterisk.
             Select Case Asc(e.KeyChar)
                 Case 44
                     e.Handled = True
@@ -226,9 +225,9 @@ Public Class Form1
 
             For i = 0 To lstFieldVal.Items.Count - 1
                 ' Each entry is stored as "name,value" and split on the first comma when read
-                ' back. This works because commas are blocked in both the field name and the value
-                ' boxes, so index 0 is always the field name and index 1 the whole value.
-                Values.Add(txtFieldname.Text.Trim & "," & lstFieldVal.Items(i).ToString)
+                ' back. Commas are blocked in the field name box, so index 0 is always the field
+                ' name and index 1 the whole value.
+                If (chkAddValues.Checked = True) Then Values.Add(txtFieldname.Text.Trim & "," & lstFieldVal.Items(i).ToString)
             Next
 
 
@@ -275,13 +274,14 @@ Main:       For j As Integer = 0 To Values.Count - 1
                 cmbRequired.SelectedItem = lstField.SelectedItems(0).SubItems(3).Text.Trim
                 txtDefault.Text = lstField.SelectedItems(0).SubItems(4).Text.Trim
 
+                chkAddValues.Checked = False
                 For i As Integer = 0 To Values.Count - 1
                     If txtFieldname.Text = Split(Values.Item(i), ",")(0) Then
                         ' Checking the box raises CheckedChanged, which clears txtDefault again.
                         ' So a field with list values shows no default, matching the rule enforced
                         ' when it was added.
                         chkAddValues.Checked = True
-                        lstFieldVal.Items.Add(Split(Values.Item(i), ",")(1))
+                        lstFieldVal.Items.Add(Split(Values.Item(i), ",", 2)(1))
                     End If
                 Next
 
@@ -361,7 +361,7 @@ Main:       For j As Integer = 0 To Values.Count - 1
                         For j As Integer = 0 To Values.Count - 1
                             If lstField.Items(i).SubItems.Item(0).Text = Split(Values.Item(j), ",")(0) Then
                                 w.WriteStartElement("value")
-                                w.WriteValue(Split(Values.Item(j), ",")(1))
+                                w.WriteValue(Split(Values.Item(j), ",", 2)(1))
                                 w.WriteEndElement()
                             End If
                         Next
@@ -397,11 +397,10 @@ Main:       For j As Integer = 0 To Values.Count - 1
                     w.WriteStartElement("mandatory")
                     w.WriteValue(lstField.Items(i).SubItems(3).Text.Trim.ToLower)
                     w.WriteEndElement()
-                    ' The default element is written only when a default exists, and its text is
-                    ' lowercased like the other values.
+                    ' The default element is written only when a default exists, with its text as entered.
                     If Not lstField.Items(i).SubItems(4).Text = "" Then
                         w.WriteStartElement("default")
-                        w.WriteValue(lstField.Items(i).SubItems(4).Text.Trim.ToLower)
+                        w.WriteValue(lstField.Items(i).SubItems(4).Text.Trim)
                         w.WriteEndElement()
                     End If
                     If lstField.Items(i).Tag = "Values" Then
@@ -443,6 +442,15 @@ Main:       For j As Integer = 0 To Values.Count - 1
 
     Private Sub btnUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpdate.Click
         If Not lstField.SelectedIndices.Count = 0 Then
+            ' The row's list values are stored again under the edited name, as btnAdd_Click stores
+            ' them, and the tag follows them.
+            For j As Integer = Values.Count - 1 To 0 Step -1
+                If lstField.SelectedItems(0).SubItems.Item(0).Text = Split(Values.Item(j), ",")(0) Then Values.RemoveAt(j)
+            Next
+            For i As Integer = 0 To lstFieldVal.Items.Count - 1
+                If (chkAddValues.Checked = True) Then Values.Add(txtFieldname.Text.Trim & "," & lstFieldVal.Items(i).ToString)
+            Next
+            lstField.SelectedItems(0).Tag = If(chkAddValues.Checked And lstFieldVal.Items.Count > 0, "Values", "NoValues")
             lstField.SelectedItems(0).SubItems.Item(0).Text = txtFieldname.Text.Trim
             lstField.SelectedItems(0).SubItems.Item(1).Text = txttitle.Text.Trim
             lstField.SelectedItems(0).SubItems.Item(2).Text = cmbType.Text
