@@ -243,7 +243,6 @@ Public Class Form1
     End Sub
 
     Private Sub btnDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDel.Click
-        Dim al As New ArrayList
         If Not lstField.SelectedItems.Count = 0 Then
             btnAdd.Enabled = True
 ' GoTo restarts the For from zero after each removal. A For loop reads Values.Count only once, so
@@ -293,10 +292,6 @@ Main:       For j As Integer = 0 To Values.Count - 1
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
-        Dim xws As New Xml.XmlWriterSettings()
-        xws.Indent = True
-        xws.NewLineOnAttributes = True
-
         If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             ' This skips writing when the chosen path is an existing folder.
             If Not IO.Directory.Exists(SaveFileDialog1.FileName) Then
